@@ -1,0 +1,4 @@
+Partial Public Class frmPrincipal
+    Inherits Form
+
+End Class

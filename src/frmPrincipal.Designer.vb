@@ -1,0 +1,54 @@
+Partial Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tmrIdiomas As System.Windows.Forms.Timer
+    Friend WithEvents panel_salones As System.Windows.Forms.Panel
+    Friend WithEvents bt_salir_salones As System.Windows.Forms.Button
+    Public WithEvents grid_Detalles As System.Windows.Forms.DataGridView
+    Friend WithEvents btnVerTodo As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnConfiguracion As System.Windows.Forms.Button
+    Friend WithEvents btnVerServidos As System.Windows.Forms.Button
+    Friend WithEvents btnVerNoServidos As System.Windows.Forms.Button
+    Friend WithEvents lblNumPedido As System.Windows.Forms.Label
+    Friend WithEvents PanelGrid As System.Windows.Forms.Panel
+    Friend WithEvents lblSegActualizacion As System.Windows.Forms.Label
+    Friend WithEvents tmrActualizar As System.Windows.Forms.Timer
+    Friend WithEvents lblHora As System.Windows.Forms.Label
+    Friend WithEvents tmrHora As System.Windows.Forms.Timer
+    Friend WithEvents PanelConfig As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents SelectorSeg As System.Windows.Forms.TrackBar
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents BtnOnOffPwd As Visor.btnOnOff
+    Friend WithEvents btnSalirConfig As System.Windows.Forms.Button
+    Friend WithEvents lblSegundos As System.Windows.Forms.Label
+    Friend WithEvents btnColor6 As System.Windows.Forms.Button
+    Friend WithEvents btnColor5 As System.Windows.Forms.Button
+    Friend WithEvents btnColor4 As System.Windows.Forms.Button
+    Friend WithEvents btnColor3 As System.Windows.Forms.Button
+    Friend WithEvents btnColor2 As System.Windows.Forms.Button
+    Friend WithEvents btnColor1 As System.Windows.Forms.Button
+    Friend WithEvents BtnOnOffTotal As Visor.btnOnOff
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTotalServidos As System.Windows.Forms.Label
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents btnMostrarSinServir As System.Windows.Forms.Button
+    Friend WithEvents btnPedidosServidos As System.Windows.Forms.Button
+    Friend WithEvents btnUtilizarVisor As Visor.btnOnOff
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblNomZona As System.Windows.Forms.Label
+    Friend WithEvents lblNoTienePendientes As System.Windows.Forms.Label
+    Friend WithEvents bt_enviarcocina As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmdCrearConexion As System.Windows.Forms.Button
+    Friend WithEvents lblCarpeta As System.Windows.Forms.Label
+    Public WithEvents gridPlatos As System.Windows.Forms.DataGridView
+    Friend WithEvents Servidos_cocina As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Servidos_Barra As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Servidos_Cocina_30 As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class
