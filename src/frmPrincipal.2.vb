@@ -210,6 +210,10 @@ Partial Public Class frmPrincipal
     End Function
 
 
+    Function CalcularTotal() As Integer
+        Throw New NotImplementedException()
+    End Function
+
     ''' <summary>
     ''' Returns the fecha of the first matching DestinoPedidos row, or "" when the sale and shipment
     ''' have none.

@@ -134,9 +134,9 @@ Partial Public Class frmPrincipal
         PanelGrid.Visible = False
     End Sub
 
-    Private Sub PanelVentasACtivas_ObjetoSeleccionado(sender As Object, cola As ObjetoPanel)
+    Private Sub PanelVentasACtivas_ObjetoSeleccionado(sender As Object, cola As PanelTactilTicket.ObjetoPanel) Handles PanelVentasACtivas.ObjetoSeleccionado
 
-        Dim obj As New ObjetoPanel()
+        Dim obj As New PanelTactilTicket.ObjetoPanel()
 
         obj = cola
 
@@ -160,9 +160,9 @@ Partial Public Class frmPrincipal
         PantallaInicial()
 
     End Sub
-    Private Sub PanelGrid_ObjetoSeleccionado(sender As Object, cola As ObjetoPanel)
+    Private Sub PanelGrid_ObjetoSeleccionado(sender As Object, cola As PanelTactil2017.ObjetoPanel)
 
-        Dim obj As New ObjetoPanel()
+        Dim obj As New PanelTactil2017.ObjetoPanel()
         obj = cola
 
         ValorZona = CLng(obj.Valor)
@@ -191,6 +191,49 @@ Partial Public Class frmPrincipal
         PanelVentasACtivas.MostrarLista(New List(Of Object))
         If grid_Detalles.Rows.Count > 0 Then grid_Detalles.Rows.Clear()
 
+    End Sub
+
+    ''' <summary>Shows the zone's name and reloads the orders.</summary>
+    Public Sub PantallaInicial()
+        lblNomZona.Text = obtenerNomZonaXCodigo(ValorZona)
+        cargarGrid()
+    End Sub
+
+    ''' <summary>
+    ''' Shows a tile for each active order that has units still to serve, and lists in grid_cabecera
+    ''' the dispatches whose units are all served.
+    ''' </summary>
+    Public Sub cargarGrid()
+        ' Each dispatch: sale, dispatch, hour, and whether all its units are served.
+        Dim envios As New Dictionary(Of String, Object())
+        Dim lineas = dbl.ConsultaBD_DataTableReader("select * from DestinoPedidos where MESA=0 and estado=1 order by numventa,idenvio,linea")
+        While lineas.Read
+            If Not IsDBNull(lineas("unidades")) And Not IsDBNull(lineas("NumProducto")) And Not IsDBNull(lineas("IdEnvio")) Then
+                Dim clave As String = lineas("numventa") & ";" & lineas("IdEnvio")
+                If Not envios.ContainsKey(clave) Then envios(clave) = {lineas("numventa"), lineas("IdEnvio"), lineas("fecha"), True}
+                ' Units are numbered as ObtenerDatosDetalle does: 1 to n, or n to -1 when negative.
+                Dim unidades As Integer = lineas("unidades")
+                For unidad = Math.Min(1, unidades) To Math.Max(-1, unidades)
+                    If Not estaServido(lineas("numventa"), lineas("NumProducto"), unidad, lineas("IdEnvio")) Then envios(clave)(3) = False
+                Next
+            End If
+        End While
+        lineas.Close()
+
+        Dim ventas As New List(Of Long)
+        Dim tiles As New List(Of Object)
+        grid_cabecera.Rows.Clear()
+        For Each envio In envios.Values
+            If envio(3) Then
+                grid_cabecera.Rows.Add(envio(0), envio(1), envio(2))
+            ElseIf Not ventas.Contains(envio(0)) Then
+                ventas.Add(envio(0))
+                Dim dy As New BDConsultas.DyValor With {.Valor0 = envio(0), .Valor1 = "Pedido " & envio(0), .Valor2 = colorSel.ToArgb()}
+                tiles.Add(New PanelTactilTicket.ObjetoPanel With {.Valor = dy, .Texto = dy.Valor1 & vbNewLine & envio(2)})
+            End If
+        Next
+        PanelVentasACtivas.MostrarLista(tiles)
+        lblNoTienePendientes.Visible = tiles.Count = 0 And PanelVentasACtivas.Visible
     End Sub
 
     Public Function obtenerNomZonaXCodigo(ByVal codzona As Long) As String
@@ -308,7 +351,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub frmPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmPrincipal_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Clears the shared reference so it no longer points at a closed form.
         frmPrincipalInstancia = Nothing
@@ -382,6 +425,14 @@ Partial Public Class frmPrincipal
         Return resultado
 
     End Function
+    Public Function leerCabeceraImpresionCocina() As String
+        Throw New NotImplementedException()
+    End Function
+
+    Private Sub ImprimirCocina(sender As Object, e As Printing.PrintPageEventArgs)
+        Throw New NotImplementedException()
+    End Sub
+
     Public Function imprimirEnvioCocina() As String
         Dim res As String = ""
         ' Printer 5 is the kitchen printer. The call also fills FuenteImpCocina and

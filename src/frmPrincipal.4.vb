@@ -108,6 +108,14 @@ Partial Public Class frmPrincipal
         Return txt
 
     End Function
+    Private Function Frase_partir(ByVal ancho As Integer, ByVal texto As String) As String
+        Throw New NotImplementedException()
+    End Function
+
+    Private Function cadena_cocina() As String
+        Throw New NotImplementedException()
+    End Function
+
     Private Function ConfirmaSerie(cad As String, serie As String) As Boolean
         Dim res As Boolean = False
 
@@ -135,7 +143,7 @@ Partial Public Class frmPrincipal
         Return valor.Replace("'", "''")
     End Function
 
-    Private Sub dgv_RowsAdded(ByVal sender As Object, ByVal e As DataGridViewRowsAddedEventArgs)
+    Private Sub dgv_RowsAdded(ByVal sender As Object, ByVal e As DataGridViewRowsAddedEventArgs) Handles grid_Detalles.RowsAdded
 
         ' The button is only shown here and never hidden, so it stays visible once any row is
         ' added.

@@ -72,6 +72,62 @@ Partial Public Class frmPrincipal
         Me.ColorMarcoBoton = MyCol.ObtenerColor_MarcoBoton
     End Sub
 
+    ''' <summary>
+    ''' Reads Visor.ini beside the program (lines clave=valor: conexion, idioma, BD_idGrupo), opens the
+    ''' database and loads the saved settings. Without them the program can't work, so it ends with a
+    ''' message.
+    ''' </summary>
+    Private Sub LeerFicheroInicio()
+        MyRe = New RedimensionarNet()
+        MyCol = New ColorearNet()
+        colorezar = MyCol
+        ObjetoColorear = MyCol
+        ColorServido = Color.LightGreen
+        ColorNoServido = Color.White
+        Try
+            Dim inicio As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            For Each entrada As String In File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Visor.ini"))
+                Dim partes = entrada.Split({"="c}, 2)
+                If partes.Length = 2 Then inicio(partes(0).Trim()) = partes(1).Trim()
+            Next
+            idioma = inicio("idioma")
+            BD_idGrupo = inicio("BD_idGrupo")
+            conexionBD = New OleDbConnection(inicio("conexion"))
+            conexionBD.Open()
+            dbl = New ConexionNet(conexionBD)
+            Ccn = dbl
+            BD_bd = dbl
+            cx = dbl
+
+            Dim ajustes = dbl.ConsultaBD_DataTableReader("select * from " & TABLA_IDIOMA & " where idioma=?", idioma)
+            ajustes.Read()
+            seleccionada = ajustes("ultCodigoZona")
+            ValorZona = ajustes("ultTipoVistaZona")
+            lblSegundos.Tag = ajustes("ultSegRefresco_vistaZona")
+            SelectorSeg.Value = lblSegundos.Tag
+            lblSegundos.Text = SelectorSeg.Value & " Seg"
+            BtnOnOffTotal.Valor = ajustes("activarSegActualizacion")
+            BtnOnOffPwd.Valor = ajustes("pedirPwdAnular")
+            ajustes.Close()
+            Dim principal = dbl.ConsultaBD_DataTableReader("select * from " & TABLA_PRINCIPAL)
+            principal.Read()
+            btnUtilizarVisor.Valor = principal("UtilizarVisorCocina")
+            BtnOnOffUsarImpresora.Valor = principal("LEER_CAJON_dinero")
+            principal.Close()
+        Catch ex As Exception
+            MsgBox("Visor no puede empezar: " & ex.Message, MsgBoxStyle.Critical, "Visor")
+            End
+        End Try
+
+        For Each boton In {btnColor1, btnColor2, btnColor3, btnColor4, btnColor5, btnColor6}
+            If boton.Tag = seleccionada Then colorSel = boton.BackColor
+        Next
+        btnColorSel.BackColor = colorSel
+        btnMostrarSinServir.BackColor = colorSel
+        ' The refresh starts once there is a database to read.
+        tmrActualizar.Enabled = True
+    End Sub
+
     Private Sub TraducirFormulario()
 
         If Me.idioma <> Me.fTag(Me.TAG90) Then
@@ -162,13 +218,18 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub frmPrincipal_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmPrincipal_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Anchura_formulario = Me.Width
         Me.Altura_formulario = Me.Height
+        AddHandler Resize, AddressOf redimensionarformulario
+        PantallaInicial()
     End Sub
 
     Private Sub redimensionarformulario(ByVal sender As Object, _
                                    ByVal e As EventArgs)
+        ' Setting the size below raises Resize again: that nested call does nothing.
+        If _actualizando Then Exit Sub
+        _actualizando = True
         Dim anchura_actual As Double
         Dim altura_actual As Double
 
@@ -187,7 +248,7 @@ Partial Public Class frmPrincipal
         ' from the previous size rather than from the first one.
         Me.Anchura_formulario = Me.Width
         Me.Altura_formulario = Me.Height
-
+        _actualizando = False
 
     End Sub
     Private Sub frmPantallatactil_Activated(ByVal sender As Object, _
