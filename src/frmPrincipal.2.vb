@@ -100,9 +100,10 @@ Partial Public Class frmPrincipal
                         If Not servido And filtro = 2 Then
                             grid.Rows.Add()
                             aparece = True
-                            'si quiero mostrar los no servidos y esta servido entonces no lo añado al grid
+                            'si quiero mostrar los servidos y esta servido entonces lo añado al grid
                         ElseIf servido And filtro = 3 Then
-                            aparece = False
+                            grid.Rows.Add()
+                            aparece = True
 
                             'con filtro=1 se muestran todos
                             'miro con el boolean servido para poner el color de la fila según ese valor
@@ -134,6 +135,7 @@ Partial Public Class frmPrincipal
                             grid.Rows(numreg_grid).Cells("LINEA").Value = numLineas
                             grid.Rows(numreg_grid).Cells("ServidoParcial").Value = IIf(IsDBNull(datos_sql("ServidoParcial")), "", datos_sql("ServidoParcial"))
                             grid.Rows(numreg_grid).Cells("IdEnvio").Value = datos_sql("IdEnvio")
+                            grid.Rows(numreg_grid).Cells("imp").Value = impreso
 
                             'pongo el texto en la celda hora servido
                             grid.Rows(numreg_grid).Cells("hoservido").Value = horaServido(NumVenta, datos_sql("numProducto"), numLineas, datos_sql("IdEnvio"))
@@ -168,7 +170,7 @@ Partial Public Class frmPrincipal
                                         Next
 
                                         If observaciones.Length > 2 Then
-                                            observaciones = observaciones.Substring(0, observaciones.Length - 2)
+                                            observaciones = observaciones.Substring(0, observaciones.Length - 3)
                                         End If
                                     End If
 
@@ -210,8 +212,16 @@ Partial Public Class frmPrincipal
     End Function
 
 
+    ''' <summary>
+    ''' The number of units in grid_Detalles still to serve: item rows not painted ColorServido, which
+    ''' the click marks before it counts.
+    ''' </summary>
     Function CalcularTotal() As Integer
-        Throw New NotImplementedException()
+        Dim total As Integer = 0
+        For Each fila As DataGridViewRow In grid_Detalles.Rows
+            If fila.Cells("ORDEN").Value > -1 And fila.DefaultCellStyle.BackColor <> ColorServido Then total += 1
+        Next
+        Return total
     End Function
 
     ''' <summary>

@@ -193,10 +193,37 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    ''' <summary>Shows the zone's name and reloads the orders.</summary>
+    ''' <summary>
+    ''' Opens the sale of the tile last tapped, all its dispatches, or else shows the zone's name; then
+    ''' reloads the orders.
+    ''' </summary>
     Public Sub PantallaInicial()
-        lblNomZona.Text = obtenerNomZonaXCodigo(ValorZona)
+        If CodigoSalon > 0 Then
+            Valor = CodigoSalon
+            valorEnvio = -1
+            CodigoSalon = 0
+            AbrirPedido()
+        Else
+            lblNomZona.Text = obtenerNomZonaXCodigo(ValorZona)
+        End If
         cargarGrid()
+    End Sub
+
+    ''' <summary>Shows the open sale (Valor, valorEnvio) with its units still to serve.</summary>
+    Private Sub AbrirPedido()
+        lblNumPedido.Text = Valor
+        lblNumPedido.Visible = True
+        PanelGrid.Visible = True
+        btnVerNoServidos_Click(btnVerNoServidos, EventArgs.Empty)
+        lblTotal.Text = CalcularTotal()
+    End Sub
+
+    Private Sub grid_cabecera_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grid_cabecera.CellClick
+        If e.RowIndex > -1 Then
+            Valor = grid_cabecera.Rows(e.RowIndex).Cells("numPedido").Value
+            valorEnvio = grid_cabecera.Rows(e.RowIndex).Cells("numEnvio").Value
+            AbrirPedido()
+        End If
     End Sub
 
     ''' <summary>

@@ -239,6 +239,8 @@ Partial Class frmPrincipal
         '
         Me.grid_Detalles.AllowUserToAddRows = False
         Me.grid_Detalles.ReadOnly = True
+        Me.grid_Detalles.DefaultCellStyle.SelectionBackColor = System.Drawing.Color.Transparent
+        Me.grid_Detalles.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.Black
         Me.grid_Detalles.RowHeadersVisible = False
         Me.grid_Detalles.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grid_Detalles.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.orden, Me.DENOMINACION, Me.UNIDADES, Me.hopedido, Me.hoservido, Me.NUMVENTA, Me.LINEA, Me.ServidoParcial, Me.idEnvio, Me.servido, Me.imp})

@@ -66,6 +66,20 @@ Public Module Entorno
         Return tipo.GetMethod(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(formulario, argumentos)
     End Function
 
+    ''' <summary>Taps the tile whose first line is texto.</summary>
+    Public Sub Tocar(formulario As frmPrincipal, texto As String)
+        formulario.PanelVentasACtivas.Controls.Cast(Of Button)().First(Function(tile) tile.Text.StartsWith(texto & vbNewLine)).PerformClick()
+    End Sub
+
+    ''' <summary>Clicks a row of a grid, as the user's tap does.</summary>
+    Public Sub Clic(grid As DataGridView, fila As Integer)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, fila)})
+    End Sub
+
+    Public Function Columna(grid As DataGridView, nombre As String) As Object()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(fila) fila.Cells(nombre).Value).ToArray()
+    End Function
+
     Public Function Tiles(formulario As frmPrincipal) As String()
         Return formulario.PanelVentasACtivas.Controls.Cast(Of Control)().Select(Function(tile) tile.Text.Split(ChrW(10), ChrW(13))(0)).ToArray()
     End Function
