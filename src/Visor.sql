@@ -13,7 +13,8 @@ CREATE TABLE Idiomas (Idioma TEXT, UltCodigoZona INTEGER, UltTipoVistaZona INTEG
     ActivarSegActualizacion INTEGER, PedirPwdAnular INTEGER);
 CREATE TABLE Principal (Leer_Cajon_Dinero INTEGER, ComandoCajon TEXT, UtilizarVisorCocina INTEGER, InstVisorCocina TEXT);
 CREATE TABLE DirectoImpresion (CodZonaImp INTEGER, Idioma TEXT, SecuenciaCorte TEXT);
-CREATE TABLE ImpresorasRed (Nombre TEXT, Idioma TEXT, ModoImpresion TEXT);
+CREATE TABLE ImpresorasRed (Numero INTEGER, Nombre TEXT, Idioma TEXT, ModoImpresion TEXT, Fuente TEXT DEFAULT 'Courier New',
+    NumCaracteres INTEGER DEFAULT 40);
 CREATE TABLE Vistas (Aplicacion TEXT, Grupo INTEGER, CodigoDeZona INTEGER);
 CREATE TABLE Traducciones (Formulario TEXT, Control TEXT, Texto TEXT);
 CREATE TABLE Envios_Cocina (PuntoVenta_Origen INTEGER);

@@ -452,12 +452,16 @@ Partial Public Class frmPrincipal
         Return resultado
 
     End Function
+    ''' <summary>The kitchen ticket of the open sale, numCaracteres_ImpCocina characters wide.</summary>
     Public Function leerCabeceraImpresionCocina() As String
-        Throw New NotImplementedException()
+        Return ObtenerTextoCocina(numCaracteres_ImpCocina, Valor, 0, valorEnvio, ValorZona, obtenerNomZonaXCodigo(ValorZona), 0, numMesaXCodigo(0), "", "")
     End Function
 
+    ''' <summary>Draws the kitchen ticket on the page in FuenteImpCocina (the graphic path).</summary>
     Private Sub ImprimirCocina(sender As Object, e As Printing.PrintPageEventArgs)
-        Throw New NotImplementedException()
+        Using fuente As New Font(FuenteImpCocina, 9)
+            e.Graphics.DrawString(leerCabeceraImpresionCocina(), fuente, Brushes.Black, e.MarginBounds.Location)
+        End Using
     End Sub
 
     Public Function imprimirEnvioCocina() As String

@@ -108,12 +108,48 @@ Partial Public Class frmPrincipal
         Return txt
 
     End Function
+    ''' <summary>
+    ''' Breaks texto at its spaces into lines of at most ancho characters, a longer word being cut,
+    ''' and joins them with vbCr, the character that Frase splits them back at.
+    ''' </summary>
     Private Function Frase_partir(ByVal ancho As Integer, ByVal texto As String) As String
-        Throw New NotImplementedException()
+        Dim lineas As New List(Of String)
+        Dim linea As String = ""
+        For Each palabra In texto.Split(" "c)
+            If linea.Length > 0 And linea.Length + 1 + palabra.Length > ancho Then
+                lineas.Add(linea)
+                linea = ""
+            End If
+            linea = If(linea.Length > 0, linea & " ", "") & palabra
+            While linea.Length > ancho And ancho > 0
+                lineas.Add(linea.Substring(0, ancho))
+                linea = linea.Substring(ancho)
+            End While
+        Next
+        lineas.Add(linea)
+        Return String.Join(vbCr, lineas)
     End Function
 
+    ''' <summary>
+    ''' The kitchen ticket from what ObtenerTextoCocina keeps: the order, its dispatch, mesa, zone and
+    ''' hour, a line per unit of grid_Detalles as Frase lays it out with the unit's notes under it, and
+    ''' the delivery notes.
+    ''' </summary>
     Private Function cadena_cocina() As String
-        Throw New NotImplementedException()
+        Dim texto As String = "Pedido: " & BD_numVenta & vbNewLine
+        If BD_idEnvio > -1 Then texto &= "Envio: " & BD_idEnvio & vbNewLine
+        If BD_numMesa <> "" Then texto &= "Mesa: " & BD_numMesa & vbNewLine
+        texto &= "Zona: " & BD_nomZona & vbNewLine
+        If grid_Detalles.Rows.Count > 0 Then texto &= "Hora: " & grid_Detalles.Rows(0).Cells("hopedido").Value & vbNewLine
+        texto &= vbNewLine
+        For Each fila As DataGridViewRow In grid_Detalles.Rows
+            ' Note rows (ORDEN -1) go without units, under the unit they belong to.
+            Dim unidades As String = IIf(fila.Cells("ORDEN").Value > -1, fila.Cells("UNIDADES").Value, "")
+            texto &= Frase(True, BD_numCaracteres, unidades, fila.Cells("DENOMINACION").Value) & vbNewLine
+        Next
+        Dim entrega As String = ObtenerObservacionesEntrega(BD_bd, BD_numVenta)
+        If entrega.Length > 0 Then texto &= vbNewLine & entrega & vbNewLine
+        Return texto
     End Function
 
     Private Function ConfirmaSerie(cad As String, serie As String) As Boolean

@@ -123,16 +123,4 @@ Namespace UtilidadesNet
         End Sub
     End Class
 
-    Public Module Impresion
-        Public Function obtenerImpresora(conexion As ConexionNet, numero As Integer, ByRef fuente As String, ByRef numCaracteres As Integer) As String
-            Throw New NotImplementedException()
-        End Function
-        Public Sub imprimirESCPos(texto As String, impresora As String, secuenciaCorte As String, p4 As Boolean, p5 As Integer, p6 As Object, p7 As Integer)
-            Throw New NotImplementedException()
-        End Sub
-        Public Sub CortarTicket(impresora As String, secuenciaCorte As String, p3 As String)
-            Throw New NotImplementedException()
-        End Sub
-    End Module
-
 End Namespace
