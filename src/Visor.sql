@@ -24,3 +24,4 @@ CREATE TABLE Clientes (Cif TEXT, Series_Fac TEXT, Contador INTEGER, Serie TEXT);
 
 INSERT INTO Idiomas VALUES ('es', 1, 1, 30, 1, 0);
 INSERT INTO Principal VALUES (0, '', -1, '');
+INSERT INTO Vistas VALUES ('P-Tactil2017', 1, 1);

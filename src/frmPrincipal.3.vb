@@ -121,6 +121,38 @@ Partial Public Class frmPrincipal
         lblHora.Text = String.Format("{0}", DateTime.Now)
     End Sub
 
+    Private Sub bt_salir_salones_Click(sender As Object, e As EventArgs) Handles bt_salir_salones.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>Opens another database; its name goes to lblCarpeta when it opened.</summary>
+    Private Sub cmdCrearConexion_Click(sender As Object, e As EventArgs) Handles cmdCrearConexion.Click
+        Dim anterior = conexionBD
+        AbrirConexion()
+        If conexionBD IsNot anterior AndAlso conexionBD.State = ConnectionState.Open Then lblCarpeta.Text = obtenerNombreBD()
+    End Sub
+
+    ''' <summary>Without scroll bars on the touch screen, these page grid_Detalles up and down.</summary>
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click, Button11.Click
+        PasarPagina(grid_Detalles, If(sender Is Button10, -1, 1))
+    End Sub
+
+    ''' <summary>These page the orders list that shows: grid_cabecera or the tiles.</summary>
+    Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click, Button13.Click
+        Dim sentido As Integer = If(sender Is Button12, -1, 1)
+        If grid_cabecera.Visible Then
+            PasarPagina(grid_cabecera, sentido)
+        Else
+            PanelVentasACtivas.AutoScrollPosition = New Point(0, sentido * PanelVentasACtivas.ClientSize.Height - PanelVentasACtivas.AutoScrollPosition.Y)
+        End If
+    End Sub
+
+    Private Sub PasarPagina(grid As DataGridView, sentido As Integer)
+        If grid.Rows.Count = 0 Then Exit Sub
+        Dim primera As Integer = grid.FirstDisplayedScrollingRowIndex + sentido * Math.Max(1, grid.DisplayedRowCount(False))
+        grid.FirstDisplayedScrollingRowIndex = Math.Max(0, Math.Min(grid.Rows.Count - 1, primera))
+    End Sub
+
     Private Sub btnConfiguracion_Click(sender As Object, e As EventArgs) Handles btnConfiguracion.Click
         PanelConfig.Location = panel_salones.Location
         PanelConfig.Height = panel_salones.Height - PanelConfig.Top
@@ -172,7 +204,7 @@ Partial Public Class frmPrincipal
 
         ' Saves the display settings into the row for the current idioma. The pieces are joined
         ' with commas, and SEP_BD follows each value.
-        linea = "update " & TABLA_IDIOMA & " set" & " ultCodigoZona=" & seleccionada & SEP_BD & " , " & "ultTipoVistaZona=" & ValorZona & SEP_BD & " , " & "ultSegRefresco_vistaZona=" & lblSegundos.Text & SEP_BD & " , activarSegActualizacion=" &
+        linea = "update " & TABLA_IDIOMA & " set" & " ultCodigoZona=" & seleccionada & SEP_BD & " , " & "ultTipoVistaZona=" & ValorZona & SEP_BD & " , " & "ultSegRefresco_vistaZona=" & Val(lblSegundos.Text) & SEP_BD & " , activarSegActualizacion=" &
             BtnOnOffTotal.Valor & SEP_BD & " , pedirPwdAnular=" & BtnOnOffPwd.Valor & SEP_BD 'separo las instrucciones con comas
 
         ' Single quotes in idioma are doubled so the where clause stays a valid string literal.
@@ -282,19 +314,12 @@ Partial Public Class frmPrincipal
 
         ' Builds the same settings update as the zone selection, so leaving the config panel
         ' stores the current choices.
-        linea = "update " & TABLA_IDIOMA & " set" & " ultCodigoZona=" & seleccionada & SEP_BD & " , " & "ultTipoVistaZona=" & ValorZona & SEP_BD & " , " & "ultSegRefresco_vistaZona=" & lblSegundos.Text & SEP_BD & " , activarSegActualizacion=" &
+        linea = "update " & TABLA_IDIOMA & " set" & " ultCodigoZona=" & seleccionada & SEP_BD & " , " & "ultTipoVistaZona=" & ValorZona & SEP_BD & " , " & "ultSegRefresco_vistaZona=" & Val(lblSegundos.Text) & SEP_BD & " , activarSegActualizacion=" &
             BtnOnOffTotal.Valor & SEP_BD & " , pedirPwdAnular=" & BtnOnOffPwd.Valor & SEP_BD 'separo las instrucciones con comas
 
         Dim res As Integer = dbl.Update_BD_Local(TABLA_IDIOMA, linea, "", False, "where idioma='" & Replace(idioma, "'", "''") & "'", False, "", "", "", -1)
 
-        If BtnOnOffUsarImpresora.Valor = True Then
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
-            Dim sql1 = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & Campo_Comando_Cajon & "=''" & SEP_BD)
-
-        Else
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
-
-        End If
+        BtnOnOffUsarImpresora_CambiaValor()
 
         ' When r350Instalada is set, the changes only apply after a restart, so the user is told
         ' before the form closes.
@@ -368,7 +393,21 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub CerrarPanelConfig(sender As Object, e As EventArgs)
+    ''' <summary>Saves the printer setting when it is switched; leaving the panel saves it too.</summary>
+    Private Sub BtnOnOffUsarImpresora_CambiaValor() Handles BtnOnOffUsarImpresora.CambiaValor
+
+        If BtnOnOffUsarImpresora.Valor = True Then
+            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
+            Dim sql1 = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & Campo_Comando_Cajon & "=''" & SEP_BD)
+
+        Else
+            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
+
+        End If
+
+    End Sub
+
+    Private Sub CerrarPanelConfig(sender As Object, e As EventArgs) Handles PanelConfig.Click
         PanelConfig.Visible = False
         btnConfiguracion.Visible = True
         bt_salir_salones.Visible = True

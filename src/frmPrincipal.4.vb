@@ -192,7 +192,7 @@ Partial Public Class frmPrincipal
         Me.lblSegundos2.Text = Me.lblSegundos.Text
     End Sub
 
-    Private Sub PictureBox4_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
         ' The zone is saved before PantallaInicial runs.
         ValorZona = 5
 
@@ -202,7 +202,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) 'Detecta el click con el raton
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click 'Detecta el click con el raton
         ValorZona = 4
         guardarZona()
         PantallaInicial()

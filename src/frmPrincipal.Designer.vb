@@ -31,6 +31,12 @@ Partial Class frmPrincipal
         Me.btnVerServidos = New System.Windows.Forms.Button()
         Me.grid_Detalles = New System.Windows.Forms.DataGridView()
         Me.bt_enviarcocina = New System.Windows.Forms.Button()
+        Me.Button12 = New System.Windows.Forms.Button()
+        Me.Button13 = New System.Windows.Forms.Button()
+        Me.Button10 = New System.Windows.Forms.Button()
+        Me.Button11 = New System.Windows.Forms.Button()
+        Me.cmdCrearConexion = New System.Windows.Forms.Button()
+        Me.lblCarpeta = New System.Windows.Forms.Label()
         Me.SelectorSeg = New System.Windows.Forms.TrackBar()
         Me.lblSegundos = New System.Windows.Forms.Label()
         Me.btnColor1 = New System.Windows.Forms.Button()
@@ -140,14 +146,14 @@ Partial Class frmPrincipal
         '
         'panel_salones
         '
-        Me.panel_salones.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblNoTienePendientes, Me.PanelVentasACtivas, Me.grid_cabecera})
+        Me.panel_salones.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblNoTienePendientes, Me.PanelVentasACtivas, Me.grid_cabecera, Me.Button12, Me.Button13})
         Me.panel_salones.Location = New System.Drawing.Point(0, 60)
         Me.panel_salones.Name = "panel_salones"
         Me.panel_salones.Size = New System.Drawing.Size(520, 680)
         '
         'PanelGrid
         '
-        Me.PanelGrid.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblNumPedido, Me.lblNomMesa, Me.lblSalon, Me.lblTotal, Me.btnVerTodo, Me.btnVerNoServidos, Me.btnVerServidos, Me.grid_Detalles, Me.bt_enviarcocina})
+        Me.PanelGrid.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblNumPedido, Me.lblNomMesa, Me.lblSalon, Me.lblTotal, Me.btnVerTodo, Me.btnVerNoServidos, Me.btnVerServidos, Me.grid_Detalles, Me.bt_enviarcocina, Me.Button10, Me.Button11})
         Me.PanelGrid.Visible = False
         Me.PanelGrid.Location = New System.Drawing.Point(525, 60)
         Me.PanelGrid.Name = "PanelGrid"
@@ -155,7 +161,7 @@ Partial Class frmPrincipal
         '
         'PanelConfig
         '
-        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig})
+        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig, Me.cmdCrearConexion, Me.lblCarpeta})
         Me.PanelConfig.Visible = False
         Me.PanelConfig.Location = New System.Drawing.Point(0, 60)
         Me.PanelConfig.Name = "PanelConfig"
@@ -255,6 +261,47 @@ Partial Class frmPrincipal
         Me.bt_enviarcocina.Name = "bt_enviarcocina"
         Me.bt_enviarcocina.Size = New System.Drawing.Size(155, 50)
         Me.bt_enviarcocina.Text = "Enviar a Cocina"
+        '
+        'Button12
+        '
+        Me.Button12.Location = New System.Drawing.Point(5, 620)
+        Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(250, 55)
+        Me.Button12.Text = "Subir pedidos"
+        '
+        'Button13
+        '
+        Me.Button13.Location = New System.Drawing.Point(265, 620)
+        Me.Button13.Name = "Button13"
+        Me.Button13.Size = New System.Drawing.Size(250, 55)
+        Me.Button13.Text = "Bajar pedidos"
+        '
+        'Button10
+        '
+        Me.Button10.Location = New System.Drawing.Point(5, 565)
+        Me.Button10.Name = "Button10"
+        Me.Button10.Size = New System.Drawing.Size(160, 50)
+        Me.Button10.Text = "Subir detalle"
+        '
+        'Button11
+        '
+        Me.Button11.Location = New System.Drawing.Point(170, 565)
+        Me.Button11.Name = "Button11"
+        Me.Button11.Size = New System.Drawing.Size(160, 50)
+        Me.Button11.Text = "Bajar detalle"
+        '
+        'cmdCrearConexion
+        '
+        Me.cmdCrearConexion.Location = New System.Drawing.Point(20, 250)
+        Me.cmdCrearConexion.Name = "cmdCrearConexion"
+        Me.cmdCrearConexion.Size = New System.Drawing.Size(200, 50)
+        Me.cmdCrearConexion.Text = "Abrir base de datos"
+        '
+        'lblCarpeta
+        '
+        Me.lblCarpeta.Location = New System.Drawing.Point(230, 250)
+        Me.lblCarpeta.Name = "lblCarpeta"
+        Me.lblCarpeta.Size = New System.Drawing.Size(300, 50)
         '
         'SelectorSeg
         '

@@ -71,6 +71,11 @@ Public Module Entorno
         formulario.PanelVentasACtivas.Controls.Cast(Of Button)().First(Function(tile) tile.Text.StartsWith(texto & vbNewLine)).PerformClick()
     End Sub
 
+    ''' <summary>Clicks a control that has no PerformClick.</summary>
+    Public Sub Clic(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Clicks a row of a grid, as the user's tap does.</summary>
     Public Sub Clic(grid As DataGridView, fila As Integer)
         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, fila)})
