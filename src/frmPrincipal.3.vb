@@ -121,6 +121,10 @@ Partial Public Class frmPrincipal
         lblHora.Text = String.Format("{0}", DateTime.Now)
     End Sub
 
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
+        frmSolicitar.Show()
+    End Sub
+
     Private Sub bt_salir_salones_Click(sender As Object, e As EventArgs) Handles bt_salir_salones.Click
         Me.Close()
     End Sub

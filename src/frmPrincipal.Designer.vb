@@ -31,6 +31,7 @@ Partial Class frmPrincipal
         Me.btnVerServidos = New System.Windows.Forms.Button()
         Me.grid_Detalles = New System.Windows.Forms.DataGridView()
         Me.bt_enviarcocina = New System.Windows.Forms.Button()
+        Me.Button8 = New System.Windows.Forms.Button()
         Me.Button12 = New System.Windows.Forms.Button()
         Me.Button13 = New System.Windows.Forms.Button()
         Me.Button10 = New System.Windows.Forms.Button()
@@ -161,7 +162,7 @@ Partial Class frmPrincipal
         '
         'PanelConfig
         '
-        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig, Me.cmdCrearConexion, Me.lblCarpeta})
+        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig, Me.cmdCrearConexion, Me.lblCarpeta, Me.Button8})
         Me.PanelConfig.Visible = False
         Me.PanelConfig.Location = New System.Drawing.Point(0, 60)
         Me.PanelConfig.Name = "PanelConfig"
@@ -302,6 +303,13 @@ Partial Class frmPrincipal
         Me.lblCarpeta.Location = New System.Drawing.Point(230, 250)
         Me.lblCarpeta.Name = "lblCarpeta"
         Me.lblCarpeta.Size = New System.Drawing.Size(300, 50)
+        '
+        'Button8
+        '
+        Me.Button8.Location = New System.Drawing.Point(20, 320)
+        Me.Button8.Name = "Button8"
+        Me.Button8.Size = New System.Drawing.Size(200, 50)
+        Me.Button8.Text = "Solicitar licencia"
         '
         'SelectorSeg
         '
