@@ -11,4 +11,15 @@ Public Class InicioTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AlRedimensionarEscalaLosControlesUnaSolaVez()
+        Using formulario = Arrancar(Pedidos)
+            Dim ancho = formulario.panel_salones.Width
+            formulario.Width \= 2
+            Assert.InRange(formulario.panel_salones.Width, ancho \ 2 - 2, ancho \ 2 + 2)
+            formulario.Width *= 2
+            Assert.InRange(formulario.panel_salones.Width, ancho - 4, ancho + 4)
+        End Using
+    End Sub
+
 End Class
