@@ -277,7 +277,7 @@ Partial Public Class frmPrincipal
                 ' Units are numbered as ObtenerDatosDetalle does: 1 to n, or n to -1 when negative.
                 Dim unidades As Integer = lineas("unidades")
                 For unidad = Math.Min(1, unidades) To Math.Max(-1, unidades)
-                    If Not estaServido(lineas("numventa"), lineas("NumProducto"), unidad, lineas("IdEnvio")) Then envios(clave)(3) = False
+                    If envios(clave)(3) AndAlso Not estaServido(lineas("numventa"), lineas("NumProducto"), unidad, lineas("IdEnvio")) Then envios(clave)(3) = False
                 Next
             End If
         End While
