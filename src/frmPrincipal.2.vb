@@ -290,6 +290,8 @@ Partial Public Class frmPrincipal
                 'miro si esta servido
                 If (estaServido(numVenta, nm_Items, unidad, idEnvio)) Then
                     Ccn.GrabacionBD("UPDATE DESTINOPEDIDOS SET SERVIDOPARCIAL=Null where numVenta=" & numVenta & " and numProducto=" & nm_Items & " and linea=" & unidad & " and idenvio=" & idEnvio)
+                    ' The served row goes too, as estaServido and the loads read ServidosParcial.
+                    Ccn.GrabacionBD("DELETE FROM ServidosParcial where numVenta=? and numProducto=? and linea=? and idenvio=?", numVenta, nm_Items, unidad, idEnvio)
                     'pongo el color del producto a blanco, pues ha sido noservido
                     grid_Detalles.Rows(rowIndex).DefaultCellStyle.BackColor = Color.White
                     grid_Detalles.ClearSelection()

@@ -245,12 +245,12 @@ Partial Public Class frmPrincipal
         cargarGrid()
     End Sub
 
-    ''' <summary>Shows the open sale (Valor, valorEnvio) with its units still to serve.</summary>
-    Private Sub AbrirPedido()
+    ''' <summary>Shows the open sale (Valor, valorEnvio) with its units still to serve, or its served ones.</summary>
+    Private Sub AbrirPedido(Optional servidos As Boolean = False)
         lblNumPedido.Text = Valor
         lblNumPedido.Visible = True
         PanelGrid.Visible = True
-        btnVerNoServidos_Click(btnVerNoServidos, EventArgs.Empty)
+        If servidos Then btnVerServidos_Click(btnVerServidos, EventArgs.Empty) Else btnVerNoServidos_Click(btnVerNoServidos, EventArgs.Empty)
         lblTotal.Text = CalcularTotal()
     End Sub
 
@@ -258,7 +258,7 @@ Partial Public Class frmPrincipal
         If e.RowIndex > -1 Then
             Valor = grid_cabecera.Rows(e.RowIndex).Cells("numPedido").Value
             valorEnvio = grid_cabecera.Rows(e.RowIndex).Cells("numEnvio").Value
-            AbrirPedido()
+            AbrirPedido(True)
         End If
     End Sub
 

@@ -46,6 +46,9 @@ Public Class DetalleTests
             Assert.Equal(Color.White, fila.DefaultCellStyle.BackColor)
             Assert.Null(fila.Cells("servido").Value)
             Assert.Equal("3", formulario.lblTotal.Text)
+            Assert.Equal(0L, Leer("select count(*) from ServidosParcial where NumVenta=12 and IdEnvio=1 and NumProducto=1 and Linea=1"))
+            formulario.btnVerTodo.PerformClick()
+            Assert.Null(formulario.grid_Detalles.Rows(0).Cells("servido").Value)
         End Using
     End Sub
 
@@ -66,6 +69,10 @@ Public Class DetalleTests
             Assert.Equal("15", formulario.lblNumPedido.Text)
             Assert.True(formulario.PanelGrid.Visible)
             Assert.Equal(1L, Miembro(formulario, "valorEnvio"))
+            ' It opens on the served filter, with the hours the units were served.
+            Assert.Equal({1, 2, 3}, Columna(formulario.grid_Detalles, "LINEA"))
+            Assert.DoesNotContain("", Columna(formulario.grid_Detalles, "hoservido"))
+            Assert.Equal(Color.Orange, formulario.btnVerServidos.BackColor)
 
             formulario.btnMostrarSinServir.PerformClick()
             Assert.False(formulario.grid_cabecera.Visible)
