@@ -52,6 +52,11 @@ Partial Class frmPrincipal
         Me.btnUtilizarVisor = New Visor.btnOnOff()
         Me.BtnOnOffUsarImpresora = New Visor.btnOnOff()
         Me.btnSalirConfig = New System.Windows.Forms.Button()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
         Me.orden = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DENOMINACION = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.UNIDADES = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -162,7 +167,7 @@ Partial Class frmPrincipal
         '
         'PanelConfig
         '
-        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig, Me.cmdCrearConexion, Me.lblCarpeta, Me.Button8})
+        Me.PanelConfig.Controls.AddRange(New System.Windows.Forms.Control() {Me.SelectorSeg, Me.lblSegundos, Me.btnColor1, Me.btnColor2, Me.btnColor3, Me.btnColor4, Me.btnColor5, Me.btnColor6, Me.btnColorSel, Me.BtnOnOffTotal, Me.BtnOnOffPwd, Me.btnUtilizarVisor, Me.BtnOnOffUsarImpresora, Me.btnSalirConfig, Me.cmdCrearConexion, Me.lblCarpeta, Me.Button8, Me.Label3, Me.Label5, Me.Label6, Me.Label7, Me.Label4})
         Me.PanelConfig.Visible = False
         Me.PanelConfig.Location = New System.Drawing.Point(0, 60)
         Me.PanelConfig.Name = "PanelConfig"
@@ -412,6 +417,41 @@ Partial Class frmPrincipal
         Me.btnSalirConfig.Name = "btnSalirConfig"
         Me.btnSalirConfig.Size = New System.Drawing.Size(200, 60)
         Me.btnSalirConfig.Text = "Guardar y salir"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(20, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(400, 20)
+        Me.Label3.Text = "Segundos entre actualizaciones"
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(20, 143)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(100, 26)
+        Me.Label5.Text = "Actualización automática"
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(130, 143)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(100, 26)
+        Me.Label6.Text = "Pedir clave para anular"
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(240, 143)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(100, 26)
+        Me.Label7.Text = "Usar visor de cocina"
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(350, 143)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(100, 26)
+        Me.Label4.Text = "Usar impresora"
         '
         'orden
         '

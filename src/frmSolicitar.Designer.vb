@@ -53,6 +53,10 @@ Partial Class frmSolicitar
         Me.lblinfo = New System.Windows.Forms.Label()
         Me.pgEspera = New System.Windows.Forms.ProgressBar()
         Me.lblFin = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
         Me.tmrEspera = New System.Windows.Forms.Timer(Me.components)
         Me.frEspera.SuspendLayout()
         Me.SuspendLayout()
@@ -60,49 +64,49 @@ Partial Class frmSolicitar
         'rbNuevaCompra
         '
         Me.rbNuevaCompra.Checked = True
-        Me.rbNuevaCompra.Location = New System.Drawing.Point(20, 15)
+        Me.rbNuevaCompra.Location = New System.Drawing.Point(130, 15)
         Me.rbNuevaCompra.Name = "rbNuevaCompra"
         Me.rbNuevaCompra.Size = New System.Drawing.Size(250, 35)
         Me.rbNuevaCompra.Text = "Nueva compra"
         '
         'rbRenovacion
         '
-        Me.rbRenovacion.Location = New System.Drawing.Point(20, 55)
+        Me.rbRenovacion.Location = New System.Drawing.Point(130, 55)
         Me.rbRenovacion.Name = "rbRenovacion"
         Me.rbRenovacion.Size = New System.Drawing.Size(250, 35)
         Me.rbRenovacion.Text = "Renovación"
         '
         'rbCambioFormateo
         '
-        Me.rbCambioFormateo.Location = New System.Drawing.Point(20, 95)
+        Me.rbCambioFormateo.Location = New System.Drawing.Point(130, 95)
         Me.rbCambioFormateo.Name = "rbCambioFormateo"
         Me.rbCambioFormateo.Size = New System.Drawing.Size(250, 35)
         Me.rbCambioFormateo.Text = "Cambio de equipo o formateo"
         '
         'rbOtros
         '
-        Me.rbOtros.Location = New System.Drawing.Point(20, 135)
+        Me.rbOtros.Location = New System.Drawing.Point(130, 135)
         Me.rbOtros.Name = "rbOtros"
         Me.rbOtros.Size = New System.Drawing.Size(100, 35)
         Me.rbOtros.Text = "Otros"
         '
         'txtOtros
         '
-        Me.txtOtros.Location = New System.Drawing.Point(130, 140)
+        Me.txtOtros.Location = New System.Drawing.Point(240, 140)
         Me.txtOtros.Name = "txtOtros"
-        Me.txtOtros.Size = New System.Drawing.Size(450, 30)
+        Me.txtOtros.Size = New System.Drawing.Size(340, 30)
         '
         'txtNombre
         '
-        Me.txtNombre.Location = New System.Drawing.Point(20, 190)
+        Me.txtNombre.Location = New System.Drawing.Point(130, 190)
         Me.txtNombre.Name = "txtNombre"
-        Me.txtNombre.Size = New System.Drawing.Size(560, 30)
+        Me.txtNombre.Size = New System.Drawing.Size(450, 30)
         '
         'txtEmail
         '
-        Me.txtEmail.Location = New System.Drawing.Point(20, 235)
+        Me.txtEmail.Location = New System.Drawing.Point(130, 235)
         Me.txtEmail.Name = "txtEmail"
-        Me.txtEmail.Size = New System.Drawing.Size(560, 30)
+        Me.txtEmail.Size = New System.Drawing.Size(450, 30)
         '
         'lbladvertencia
         '
@@ -279,6 +283,34 @@ Partial Class frmSolicitar
         Me.lblFin.Name = "lblFin"
         Me.lblFin.Size = New System.Drawing.Size(540, 150)
         '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(20, 15)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(100, 35)
+        Me.Label1.Text = "Motivo:"
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(20, 190)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(100, 30)
+        Me.Label2.Text = "Nombre:"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(20, 235)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(100, 30)
+        Me.Label3.Text = "E-mail:"
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(440, 310)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(140, 60)
+        Me.Label5.Text = "Teclado: escriba en la casilla elegida"
+        '
         'tmrEspera
         '
         Me.tmrEspera.Interval = 200
@@ -286,7 +318,7 @@ Partial Class frmSolicitar
         'frmSolicitar
         '
         Me.ClientSize = New System.Drawing.Size(600, 570)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.frEspera, Me.rbNuevaCompra, Me.rbRenovacion, Me.rbCambioFormateo, Me.rbOtros, Me.txtOtros, Me.txtNombre, Me.txtEmail, Me.lbladvertencia, Me.bt_1, Me.bt_2, Me.bt_3, Me.bt_4, Me.bt_5, Me.bt_6, Me.bt_7, Me.bt_8, Me.bt_9, Me.bt_0, Me.Button24, Me.Button25, Me.Button26, Me.Button27, Me.Button28, Me.Button32, Me.Button33, Me.Button11, Me.bt_ce, Me.cmdEnvio})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.frEspera, Me.rbNuevaCompra, Me.rbRenovacion, Me.rbCambioFormateo, Me.rbOtros, Me.txtOtros, Me.txtNombre, Me.txtEmail, Me.lbladvertencia, Me.bt_1, Me.bt_2, Me.bt_3, Me.bt_4, Me.bt_5, Me.bt_6, Me.bt_7, Me.bt_8, Me.bt_9, Me.bt_0, Me.Button24, Me.Button25, Me.Button26, Me.Button27, Me.Button28, Me.Button32, Me.Button33, Me.Button11, Me.bt_ce, Me.cmdEnvio, Me.Label1, Me.Label2, Me.Label3, Me.Label5})
         Me.Name = "frmSolicitar"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Solicitar licencia"
