@@ -151,10 +151,17 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
+    ''' <summary>
+    ''' Makes current the last row of the next page, which the grid scrolls to its bottom, or the first
+    ''' row of the previous page, which it scrolls to its top: Mono doesn't scroll when
+    ''' FirstDisplayedScrollingRowIndex is set. A current cell raises no CellClick.
+    ''' </summary>
     Private Sub PasarPagina(grid As DataGridView, sentido As Integer)
         If grid.Rows.Count = 0 Then Exit Sub
-        Dim primera As Integer = grid.FirstDisplayedScrollingRowIndex + sentido * Math.Max(1, grid.DisplayedRowCount(False))
-        grid.FirstDisplayedScrollingRowIndex = Math.Max(0, Math.Min(grid.Rows.Count - 1, primera))
+        Dim pagina As Integer = Math.Max(1, grid.DisplayedRowCount(False))
+        Dim fila As Integer = grid.Rows.GetFirstRow(DataGridViewElementStates.Displayed) + If(sentido > 0, 2 * pagina - 1, -pagina)
+        grid.CurrentCell = grid.Rows(Math.Max(0, Math.Min(grid.Rows.Count - 1, fila))).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(columna) columna.Visible).Index)
+        grid.ClearSelection()
     End Sub
 
     Private Sub btnConfiguracion_Click(sender As Object, e As EventArgs) Handles btnConfiguracion.Click

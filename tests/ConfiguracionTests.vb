@@ -49,15 +49,21 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub LosBotonesDeDesplazamientoPasanPagina()
-        Using formulario = Arrancar("INSERT INTO DestinoPedidos (NumVenta, IdEnvio, Linea, NumProducto, CodProd, Denom, Unidades, Fecha) VALUES (40, 1, 1, 1, 107, 'Croquetas', 30, '14:00')")
+        Using formulario = Arrancar("INSERT INTO DestinoPedidos (NumVenta, IdEnvio, Linea, NumProducto, CodProd, Denom, Unidades, Fecha) VALUES (40, 1, 1, 1, 107, 'Croquetas', 100, '14:00')")
             Tocar(formulario, "Pedido 40")
+            ' The row that the grid really shows first, once painted.
+            Dim primera = Function()
+                              formulario.grid_Detalles.Refresh()
+                              Return formulario.grid_Detalles.Rows.GetFirstRow(DataGridViewElementStates.Displayed)
+                          End Function
             formulario.Button11.PerformClick()
-            Dim pagina = formulario.grid_Detalles.FirstDisplayedScrollingRowIndex
+            Dim pagina = primera()
             Assert.True(pagina > 0)
             formulario.Button11.PerformClick()
-            Assert.True(formulario.grid_Detalles.FirstDisplayedScrollingRowIndex > pagina)
+            Assert.True(primera() > pagina)
             formulario.Button10.PerformClick()
-            Assert.Equal(pagina, formulario.grid_Detalles.FirstDisplayedScrollingRowIndex)
+            Assert.Equal(pagina, primera())
+            Assert.Equal(0L, Leer("select count(*) from ServidosParcial where NumVenta=40"))
         End Using
     End Sub
 
