@@ -52,8 +52,8 @@ Partial Public Class frmPrincipal
 
 
             While datos_sql.Read
-                unidades = datos_sql("unidades")
-                denominacion = datos_sql("denom")
+                unidades = IIf(IsDBNull(datos_sql("unidades")), 0, datos_sql("unidades"))
+                denominacion = IIf(IsDBNull(datos_sql("denom")), "", datos_sql("denom"))
                 'recojo el cod de producto
                 codprod = IIf(IsDBNull(datos_sql("codProd")), 1, datos_sql("codProd"))
                 ' Rows missing unidades, NumProducto or IdEnvio produce no grid rows.
@@ -127,7 +127,7 @@ Partial Public Class frmPrincipal
                             grid.Rows(numreg_grid).Height = 40
                             grid.Rows(numreg_grid).DefaultCellStyle.Font = New System.Drawing.Font("Arial", 14)
                             grid.Rows(numreg_grid).Cells("ORDEN").Value = datos_sql("numProducto")
-                            grid.Rows(numreg_grid).Cells("DENOMINACION").Value = datos_sql("denom")
+                            grid.Rows(numreg_grid).Cells("DENOMINACION").Value = denominacion
                             ' Each row stands for one unit, so it carries only the unit's sign.
                             grid.Rows(numreg_grid).Cells("UNIDADES").Value = 1 * sign
 

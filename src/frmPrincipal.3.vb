@@ -398,7 +398,7 @@ Partial Public Class frmPrincipal
             dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "instVisorcocina=''" & SEP_BD)
 
         Else
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=-1" & SEP_BD)
+            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=0" & SEP_BD)
 
         End If
 

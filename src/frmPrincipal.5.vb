@@ -168,7 +168,8 @@ Partial Public Class frmPrincipal
                         Me.conexionBD.Open()
 
                     Catch ex As Exception
-                        'a veces da error abriendo las conexiones en un primer momento, esto lo soluciona
+                        ' The handler below shows why it did not open.
+                        Throw
                     End Try
 
 

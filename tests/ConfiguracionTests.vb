@@ -10,6 +10,7 @@ Public Class ConfiguracionTests
         formulario.btnColor3.PerformClick()
         formulario.BtnOnOffTotal.PerformClick()
         formulario.BtnOnOffUsarImpresora.PerformClick()
+        formulario.btnUtilizarVisor.PerformClick()
         Assert.Equal("", Leer("select ComandoCajon from Principal"))
         formulario.btnSalirConfig.PerformClick()
         Assert.True(formulario.IsDisposed)
@@ -19,6 +20,7 @@ Public Class ConfiguracionTests
             Assert.Equal("45 Seg", formulario2.lblSegundos.Text)
             Assert.Equal(Color.Khaki, formulario2.btnColorSel.BackColor)
             Assert.False(formulario2.BtnOnOffTotal.Valor)
+            Assert.False(formulario2.btnUtilizarVisor.Valor)
         End Using
     End Sub
 

@@ -81,16 +81,18 @@ Public Class DetalleTests
     End Sub
 
     <Fact>
-    Public Sub LasUnidadesNegativasSonFilasSinNotasYUnaVentaCeroNoCargaNada()
-        Using formulario = Arrancar("INSERT INTO DestinoPedidos (NumVenta, IdEnvio, Linea, NumProducto, CodProd, Denom, Unidades, Fecha) VALUES (30, 1, 1, 1, 106, 'Vino', -2, '14:00')",
+    Public Sub LasUnidadesNegativasSonFilasSinNotasLasLineasIncompletasNoParanLaCargaYUnaVentaCeroNoCargaNada()
+        Using formulario = Arrancar("INSERT INTO DestinoPedidos (NumVenta, IdEnvio, Linea, NumProducto, CodProd, Denom, Unidades, Fecha) VALUES (30, 1, 1, 1, 106, 'Vino', -2, '14:00'), (30, 1, 2, 2, 107, NULL, 1, '14:00'), (30, 1, 3, 3, 108, 'Pan', NULL, '14:00')",
                                     "INSERT INTO LineasPedido (NumVenta, IdEnvio, Linea, NumProducto, Codigo, Tipo, Observaciones) VALUES (30, 1, 1, 1, 106, 5, 'anulado')")
             Assert.Equal({"Pedido 30"}, Tiles(formulario))
             Tocar(formulario, "Pedido 30")
-            Assert.Equal({-2, -1}, Columna(formulario.grid_Detalles, "LINEA"))
-            Assert.Equal({-1, -1}, Columna(formulario.grid_Detalles, "UNIDADES"))
+            ' A dish with no name still shows its unit; a line with no units shows nothing.
+            Assert.Equal({-2, -1, 1}, Columna(formulario.grid_Detalles, "LINEA"))
+            Assert.Equal({-1, -1, 1}, Columna(formulario.grid_Detalles, "UNIDADES"))
+            Assert.Equal({"Vino", "Vino", ""}, Columna(formulario.grid_Detalles, "DENOMINACION"))
 
             formulario.ObtenerDatosDetalle(0, formulario.grid_Detalles, -1, 1)
-            Assert.Equal(2, formulario.grid_Detalles.Rows.Count)
+            Assert.Equal(3, formulario.grid_Detalles.Rows.Count)
         End Using
     End Sub
 
