@@ -280,18 +280,18 @@ Partial Public Class frmPrincipal
         Dim rowIndex As Integer = e.RowIndex
         ' A row index of -1 is the header row and is ignored.
         If rowIndex > -1 Then
-            Dim nm_Items As Long = grid_Detalles.Rows(rowIndex).Cells("ORDEN").Value
+            Dim numProducto As Long = grid_Detalles.Rows(rowIndex).Cells("ORDEN").Value
             'Si es un Item de producto 
-            If nm_Items > -1 Then
+            If numProducto > -1 Then
                 Dim unidad As Long = grid_Detalles.Rows(rowIndex).Cells("LINEA").Value
                 Dim numVenta As Long = grid_Detalles.Rows(rowIndex).Cells("NUMVENTA").Value
                 Dim idEnvio As Long = grid_Detalles.Rows(rowIndex).Cells("idEnvio").Value
 
                 'miro si esta servido
-                If (estaServido(numVenta, nm_Items, unidad, idEnvio)) Then
-                    Ccn.GrabacionBD("UPDATE DESTINOPEDIDOS SET SERVIDOPARCIAL=Null where numVenta=" & numVenta & " and numProducto=" & nm_Items & " and linea=" & unidad & " and idenvio=" & idEnvio)
+                If (estaServido(numVenta, numProducto, unidad, idEnvio)) Then
+                    Ccn.GrabacionBD("UPDATE DESTINOPEDIDOS SET SERVIDOPARCIAL=Null where numVenta=" & numVenta & " and numProducto=" & numProducto & " and linea=" & unidad & " and idenvio=" & idEnvio)
                     ' The served row goes too, as estaServido and the loads read ServidosParcial.
-                    Ccn.GrabacionBD("DELETE FROM ServidosParcial where numVenta=? and numProducto=? and linea=? and idenvio=?", numVenta, nm_Items, unidad, idEnvio)
+                    Ccn.GrabacionBD("DELETE FROM ServidosParcial where numVenta=? and numProducto=? and linea=? and idenvio=?", numVenta, numProducto, unidad, idEnvio)
                     'pongo el color del producto a blanco, pues ha sido noservido
                     grid_Detalles.Rows(rowIndex).DefaultCellStyle.BackColor = Color.White
                     grid_Detalles.ClearSelection()
@@ -304,7 +304,7 @@ Partial Public Class frmPrincipal
                     Dim consulta As String = ""
                     ' The values are passed as name=value pairs, each ending in ';'.
                     consulta = "numVenta=" & numVenta & ";"
-                    consulta = consulta & "numProducto=" & nm_Items & ";"
+                    consulta = consulta & "numProducto=" & numProducto & ";"
                     consulta = consulta & "linea=" & unidad & ";"
                     ' The time and date are stored as short strings in the current culture's
                     ' format.
@@ -333,12 +333,12 @@ Partial Public Class frmPrincipal
     ''' An item unit counts as served when ServidosParcial has a row matching the sale, product
     ''' number, unit line and shipment.
     ''' </summary>
-    Function estaServido(numventa As Long, codprod As Long, indice As Long, idenvio As Long) As Boolean
+    Function estaServido(numventa As Long, numProducto As Long, indice As Long, idenvio As Long) As Boolean
         Dim ConsListaProductos As String
         Dim readerListaProductos As DataTableReader
         Dim resp As Boolean = False
 
-        ConsListaProductos = "select * from ServidosParcial where NumVenta=" & numventa & " and numProducto=" & codprod & " and linea=" & indice & " and idenvio=" & idenvio
+        ConsListaProductos = "select * from ServidosParcial where NumVenta=" & numventa & " and numProducto=" & numProducto & " and linea=" & indice & " and idenvio=" & idenvio
         readerListaProductos = Ccn.ConsultaBD_DataTableReader(ConsListaProductos)
         If readerListaProductos.Read Then
             'si encuentra el item servido
@@ -353,12 +353,12 @@ Partial Public Class frmPrincipal
     ''' Returns the stored HoraServido for the unit, or "" if it has no served row. impreso gets the
     ''' Estado column, or 0 when it is null.
     ''' </summary>
-    Function horaServido(numventa As Long, codprod As Long, indice As Long, idenvio As Long, Optional ByRef impreso As Long = 0) As String
+    Function horaServido(numventa As Long, numProducto As Long, indice As Long, idenvio As Long, Optional ByRef impreso As Long = 0) As String
         Dim ConsListaProductos As String
         Dim readerListaProductos As DataTableReader
         Dim resp As String = ""
 
-        ConsListaProductos = "select * from ServidosParcial where NumVenta=" & numventa & " and numProducto=" & codprod & " and linea=" & indice & " and idenvio=" & idenvio
+        ConsListaProductos = "select * from ServidosParcial where NumVenta=" & numventa & " and numProducto=" & numProducto & " and linea=" & indice & " and idenvio=" & idenvio
         readerListaProductos = Ccn.ConsultaBD_DataTableReader(ConsListaProductos)
         If readerListaProductos.Read Then
             'si encuentra el item servido

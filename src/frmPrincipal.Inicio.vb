@@ -157,10 +157,10 @@ Partial Public Class frmPrincipal
         ' If the dialog is cancelled, conexionBD is left as it was.
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Try
-                Dim frmD As String = ofd.FileName
+                Dim nombreFichero As String = ofd.FileName
 
-                If frmD.Length > 0 Then
-                    Dim miConexion As String = Me.fTag(Me.TAG6) & frmD
+                If nombreFichero.Length > 0 Then
+                    Dim miConexion As String = Me.fTag(Me.TAG6) & nombreFichero
                     conexionBD = New OleDbConnection(miConexion)
 
                     'Cargo los datos iniciales desde la Base de Datos
@@ -173,7 +173,7 @@ Partial Public Class frmPrincipal
                     End Try
 
 
-                End If 'If frmD.Length > 0 Then
+                End If 'If nombreFichero.Length > 0 Then
             Catch ex As Exception
                 MessageBox.Show(Me.fTag(Me.TAG48) & ex.Message)
             End Try 'Try
@@ -252,7 +252,7 @@ Partial Public Class frmPrincipal
         _actualizando = False
 
     End Sub
-    Private Sub frmPantallatactil_Activated(ByVal sender As Object, _
+    Private Sub frmPrincipal_Activated(ByVal sender As Object, _
                            ByVal e As EventArgs)
 
     End Sub

@@ -547,20 +547,20 @@ Partial Public Class frmPrincipal
                     If Not LCase(imp_cocina).Contains("onenote") Then
 
                         ' activa la impresion sin recibo, en tamaño a grafico
-                        Dim doc2 As New Printing.PrintDocument()
-                        doc2.PrinterSettings.PrinterName = imp_cocina
+                        Dim documento As New Printing.PrintDocument()
+                        documento.PrinterSettings.PrinterName = imp_cocina
                         ' StandardPrintController prints without showing the progress dialog.
-                        doc2.PrintController = New System.Drawing.Printing.StandardPrintController()
+                        documento.PrintController = New System.Drawing.Printing.StandardPrintController()
                         Dim ps As New Printing.PaperSource
                         ps.SourceName = "Automatically Select"
                         ps.RawKind = 276
-                        doc2.DefaultPageSettings.PaperSource = ps
+                        documento.DefaultPageSettings.PaperSource = ps
 
 
                         ' ImprimirCocina draws the page contents when Print raises PrintPage.
-                        AddHandler doc2.PrintPage, AddressOf ImprimirCocina
+                        AddHandler documento.PrintPage, AddressOf ImprimirCocina
 
-                        doc2.Print()
+                        documento.Print()
 
                         ' The cut is sent separately after the graphic job, and only when a cut
                         ' sequence is set.

@@ -18,13 +18,13 @@ Partial Public Class frmPrincipal
     ''' The Long ids here and the Integer ids further down hold the same kinds of values. Narrowing
     ''' a Long above Integer.MaxValue into one of the Integer fields throws OverflowException.
     ''' </summary>
-    Private id_plato_ckeckpedido As Long
+    Private id_plato_checkpedido As Long
     Private id_Pedido_checkpedido As Long
     Private nombreEmpleadoItem As String
     Private num_envio_checkpedido As Long
     Private codEmpleadoSeleccionado As String
     Private Nombre_Salon_Actual As String
-    Private Nomr_zona_Actual As String
+    Private Nombre_zona_Actual As String
     Private codSalonActual As Integer
     Private codZonaActual As Integer
     Private idFamilia As String
