@@ -209,12 +209,11 @@ Partial Public Class frmPrincipal
     End Sub
 
     Public Sub guardarZona()
-        Dim consulta As String = ""
-        consulta = consulta & "<Visor><CodigoDeZona>" & ValorZona & "</CodigoDeZona></Visor>"
+        Dim consulta As String = "<Visor><CodigoDeZona>" & ValorZona & "</CodigoDeZona></Visor>"
 
         ' This overwrites the view row for this application and group. BD_idGrupo is placed
         ' unquoted, so it must hold numeric text.
-        Dim resultado As Integer = BD_bd.Update_BD_Local("Vistas", consulta, "", False, "Where Aplicacion='P-Tactil2017' and grupo=" & BD_idGrupo, False, "", "", "", -1L)
+        BD_bd.Update_BD_Local("Vistas", consulta, "", False, "Where Aplicacion='P-Tactil2017' and grupo=" & BD_idGrupo, False, "", "", "", -1L)
 
 
     End Sub
@@ -226,7 +225,7 @@ Partial Public Class frmPrincipal
 
         Dim cadena As String = ""
 
-        '1. Asigno datos consulta a las variables globales para que se puedan utilizar en ambas
+        'Asigno datos consulta a las variables globales para que se puedan utilizar en ambas
 
         BD_numCaracteres = numCaracteres
         BD_numVenta = numVenta
@@ -249,8 +248,7 @@ Partial Public Class frmPrincipal
         usaNuevoCodigo = True
 
         If usaNuevoCodigo = True Then
-            Dim cadenaStr As String = cadena_cocina()
-            cadena = cadenaStr
+            cadena = cadena_cocina()
 
         End If
 

@@ -90,7 +90,7 @@ Partial Public Class frmPrincipal
                         impreso = 0
                         ' This call fills impreso with the row's Estado. The hour shown in the
                         ' grid is fetched again further down.
-                        Dim horaServ As String = horaServido(NumVenta, datos_sql("numProducto"), numLineas, datos_sql("IdEnvio"), impreso)
+                        horaServido(NumVenta, datos_sql("numProducto"), numLineas, datos_sql("IdEnvio"), impreso)
 
                         'Comprobar si esta servido antes de hacer el grid de no servidos
                         servido = estaServido(NumVenta, datos_sql("NumProducto"), numLineas, datos_sql("IdEnvio"))

@@ -97,7 +97,6 @@ Partial Public Class frmPrincipal
             dbl = New ConexionNet(conexionBD)
             Ccn = dbl
             BD_bd = dbl
-            cx = dbl
 
             Dim ajustes = dbl.ConsultaBD_DataTableReader("select * from " & TABLA_IDIOMA & " where idioma=?", idioma)
             ajustes.Read()

@@ -177,11 +177,7 @@ Partial Public Class frmPrincipal
         PanelGrid.Visible = False
     End Sub
 
-    Private Sub PanelVentasACtivas_ObjetoSeleccionado(sender As Object, cola As PanelTactilTicket.ObjetoPanel) Handles PanelVentasACtivas.ObjetoSeleccionado
-
-        Dim obj As New PanelTactilTicket.ObjetoPanel()
-
-        obj = cola
+    Private Sub PanelVentasACtivas_ObjetoSeleccionado(sender As Object, obj As PanelTactilTicket.ObjetoPanel) Handles PanelVentasACtivas.ObjetoSeleccionado
 
         Dim dy As BDConsultas.DyValor
         dy = obj.Valor
@@ -203,10 +199,7 @@ Partial Public Class frmPrincipal
         PantallaInicial()
 
     End Sub
-    Private Sub PanelGrid_ObjetoSeleccionado(sender As Object, cola As PanelTactil2017.ObjetoPanel)
-
-        Dim obj As New PanelTactil2017.ObjetoPanel()
-        obj = cola
+    Private Sub PanelGrid_ObjetoSeleccionado(sender As Object, obj As PanelTactil2017.ObjetoPanel)
 
         ValorZona = CLng(obj.Valor)
 
@@ -219,7 +212,7 @@ Partial Public Class frmPrincipal
             BtnOnOffTotal.Valor & SEP_BD & " , pedirPwdAnular=" & BtnOnOffPwd.Valor & SEP_BD 'separo las instrucciones con comas
 
         ' Single quotes in idioma are doubled so the where clause stays a valid string literal.
-        Dim res As Integer = dbl.Update_BD_Local(TABLA_IDIOMA, linea, "", False, "where idioma='" & Replace(idioma, "'", "''") & "'", False, "", "", "", -1)
+        dbl.Update_BD_Local(TABLA_IDIOMA, linea, "", False, "where idioma='" & Replace(idioma, "'", "''") & "'", False, "", "", "", -1)
 
         LimpiarPantalla()
         PantallaInicial()
@@ -328,7 +321,7 @@ Partial Public Class frmPrincipal
         linea = "update " & TABLA_IDIOMA & " set" & " ultCodigoZona=" & seleccionada & SEP_BD & " , " & "ultTipoVistaZona=" & ValorZona & SEP_BD & " , " & "ultSegRefresco_vistaZona=" & Val(lblSegundos.Text) & SEP_BD & " , activarSegActualizacion=" &
             BtnOnOffTotal.Valor & SEP_BD & " , pedirPwdAnular=" & BtnOnOffPwd.Valor & SEP_BD 'separo las instrucciones con comas
 
-        Dim res As Integer = dbl.Update_BD_Local(TABLA_IDIOMA, linea, "", False, "where idioma='" & Replace(idioma, "'", "''") & "'", False, "", "", "", -1)
+        dbl.Update_BD_Local(TABLA_IDIOMA, linea, "", False, "where idioma='" & Replace(idioma, "'", "''") & "'", False, "", "", "", -1)
 
         BtnOnOffUsarImpresora_CambiaValor()
 
@@ -394,11 +387,11 @@ Partial Public Class frmPrincipal
     Private Sub btnUtilizarVisor_CambiaValor() Handles btnUtilizarVisor.CambiaValor
 
         If btnUtilizarVisor.Valor = True Then
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=-1" & SEP_BD)
+            dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=-1" & SEP_BD)
             dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "instVisorcocina=''" & SEP_BD)
 
         Else
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=0" & SEP_BD)
+            dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "UtilizarVisorCocina=0" & SEP_BD)
 
         End If
 
@@ -408,11 +401,11 @@ Partial Public Class frmPrincipal
     Private Sub BtnOnOffUsarImpresora_CambiaValor() Handles BtnOnOffUsarImpresora.CambiaValor
 
         If BtnOnOffUsarImpresora.Valor = True Then
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
-            Dim sql1 = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & Campo_Comando_Cajon & "=''" & SEP_BD)
+            dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
+            dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & Campo_Comando_Cajon & "=''" & SEP_BD)
 
         Else
-            Dim sql = dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
+            dbl.GrabacionBD("UPDATE " & TABLA_PRINCIPAL & " set " & "LEER_CAJON_dinero=" & SEP_BD)
 
         End If
 
@@ -450,7 +443,7 @@ Partial Public Class frmPrincipal
 
             If hayComida Then
 
-                Dim res As String = imprimirEnvioCocina()
+                imprimirEnvioCocina()
             End If
 
         End If
